@@ -339,7 +339,7 @@ Err_Process:
 
     ''INIFileを操作するAPI
     <DllImportAttribute("kernel32", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Private Function GetPrivateProfileString(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, _
+    Friend Function GetPrivateProfileString(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, _
                   <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpDefault As String, _
                   <MarshalAs(UnmanagedType.LPTStr)> ByVal lpReturnedString As StringBuilder, _
                   ByVal nSize As UInteger, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
@@ -350,7 +350,7 @@ Err_Process:
                    <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
     End Function
     <DllImportAttribute("kernel32", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Private Function WritePrivateProfileString(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, _
+    Friend Function WritePrivateProfileString(<MarshalAs(UnmanagedType.LPTStr)> ByVal lpApplicationName As String, _
                                                       <MarshalAs(UnmanagedType.LPTStr)> ByVal lpKeyName As String, <MarshalAs(UnmanagedType.LPTStr)> ByVal lpString As String, _
                                                       <MarshalAs(UnmanagedType.LPTStr)> ByVal lpFileName As String) As Integer
     End Function

@@ -90,7 +90,7 @@ Module ModGCPOINT
         'SYSTEM
         INISECTION = "SYSTEM"
 
-        G_MyLOGLevelNow = Val(KSPDoGetIniString2(INISECTION, "LogLevel", "5", LOGFILE))
+        G_MyLOGLEVELLimit = Val(KSPDoGetIniString2(INISECTION, "LogLevel", "5", LOGFILE))
 
         'メールプログラムパス
         wPath = KSPDoGetIniString2(INISECTION, "MAILPRG", G_SendMailPath, LOGFILE)
