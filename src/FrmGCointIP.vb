@@ -97,8 +97,8 @@ Public Class FrmGCointIP
                 Call KSPWrite_Master_Log(3, ws_IPAdress & "は見つけることができませんでした。")
             End If
         Catch ex As Exception
-            ' Exceptions are only logged, and the user sees no message.
             Call KSPWrite_Master_Log(3, ex.Message)
+            MsgBox(ex.Message)
         Finally
             fr_pop.Close()
             fr_pop.Dispose()

@@ -94,6 +94,9 @@ Err_Process:
         Dim FileFullPath As String
         Dim Val_InputStr As String
 
+        If AdmLogs(GT_wLog.ErrLog).FileName = "" Then
+            Exit Sub
+        End If
         'ログファイルのFullPath作成処理
         FileFullPath = My.Application.Info.DirectoryPath & "\" & AdmLogs(GT_wLog.ErrLog).FileName & "-" & AdmLogs(GT_wLog.ErrLog).NowGeneration & ".log"
 
@@ -158,7 +161,7 @@ Err_Process:
         Dim RetVal As Integer
         Dim LogFiles As Integer
         Dim Log As Integer
-        Dim LogFileSize As Integer
+        Dim LogFileSize As Long
         Dim wLoggingInf As New StringBuilder(256)
         Dim intStrBufSize As Integer
         Dim Val_LoggingInfoINIFileName As String
@@ -189,7 +192,7 @@ Err_Process:
 
                 ' Size in bytes is unit times LogSize, e.g. LogUnit "M" and LogSize 5 give
                 ' 5242880. With both keys absent, "K" times 1 gives 1024.
-                LogFileSize = intStrBufSize * GetPrivateProfileInt(AdmLogs(Log).IDName, "LogSize", 1, Val_LoggingInfoINIFileName)
+                LogFileSize = CLng(intStrBufSize) * GetPrivateProfileInt(AdmLogs(Log).IDName, "LogSize", 1, Val_LoggingInfoINIFileName)
 
                 AdmLogs(Log).Filesize = LogFileSize
                 AdmLogs(Log).FileGeneration = GetPrivateProfileInt(AdmLogs(Log).IDName, "LogGeneration", 1, Val_LoggingInfoINIFileName)
@@ -220,7 +223,7 @@ Err_Process:
     Private Structure T_AdmLogs
         Public IDName As String
         Public FileName As String
-        Public Filesize As Integer
+        Public Filesize As Long
         Public FileGeneration As Integer
         Public NowGeneration As Integer
     End Structure
@@ -295,7 +298,7 @@ Err_Process:
     ' //++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
     Private Function KSPUnitToNum(ByRef Unit As String) As Integer
         If Len(Unit) <> 1 Then
-            ' An empty or multi-character unit is treated as kilobytes.
+            ' An empty, multi-character or unknown unit is treated as kilobytes.
             KSPUnitToNum = 1024
         ElseIf Unit = "B" Then
             KSPUnitToNum = 1
@@ -305,6 +308,8 @@ Err_Process:
             KSPUnitToNum = 1024 * 1024
         ElseIf Unit = "G" Then
             KSPUnitToNum = 1024 * 1024 * 1024
+        Else
+            KSPUnitToNum = 1024
         End If
     End Function
 

@@ -103,7 +103,7 @@ Module ModGCPOINT
         End If
 
         'P35_DELAY
-        G_P35_DELAY = KSPDoGetIniString2(INISECTION, "P35DELAY", G_P35_DELAY, LOGFILE)
+        G_P35_DELAY = Val(KSPDoGetIniString2(INISECTION, "P35DELAY", G_P35_DELAY, LOGFILE))
 
 
         INISECTION = "USER"
@@ -623,7 +623,7 @@ Module ModGCPOINT
                                " -certificate=""" & G_OptHostKey & """" & vbCrLf
             'Upload
 
-            PgNumDum = PgNumDum & "lcd " & G_MyPath & vbCrLf
+            PgNumDum = PgNumDum & "lcd """ & G_MyPath & """" & vbCrLf
             PgNumDum = PgNumDum & "cd " & G_SCTxtDir & vbCrLf
 
             PgNumDum = PgNumDum & "get " & G_TmTxtName & vbCrLf
@@ -670,7 +670,7 @@ Module ModGCPOINT
                                DoConvIP(G_GCpointIp) & _
                                " -certificate=""" & G_OptHostKey & """" & vbCrLf
 
-            PgNumDum = PgNumDum & "lcd " & G_MyPath & vbCrLf
+            PgNumDum = PgNumDum & "lcd """ & G_MyPath & """" & vbCrLf
             PgNumDum = PgNumDum & "cd " & G_SCTxtDir & vbCrLf
             PgNumDum = PgNumDum & "get " & G_TmTxtName & vbCrLf
             PgNumDum = PgNumDum & "close" & vbCrLf

@@ -130,12 +130,12 @@ Public Class frmGCPOINTSET
 
             'ログ書込
             KSPWrite_Master_Log(3, "ファイル送信処理エラー:" & ex.Message)
+            lblMsg.Text = "ファイル送信処理エラー:" & ex.Message
 
         Finally
 
             ' Reached on success, on each early Exit Sub and after an exception, so the popup is
-            ' always closed. An exception is only logged, so lblMsg keeps the last progress
-            ' message.
+            ' always closed.
             iFrm.Close()
             iFrm.Dispose()
 
@@ -452,13 +452,7 @@ Public Class frmGCPOINTSET
         G_B2UpURL = txtUPLOADSRV.Text
 
         'データファイルに書き込み
-        DoSetIniFileIP()
-
-        'データファイルに書き込み
         If G_DHCP_Mode = 1 Then
-            ' These fixed-IP checks run only after the common values have been stored and
-            ' DoSetIniFileIP has run. A bad fixed-IP entry therefore returns -1 with the common
-            ' settings already written.
             If DoBlankCheck(txtKOTEIIP1.Text, lblTitle04.Text, G_Message) < 0 Then
                 Return -1
             End If
@@ -559,23 +553,26 @@ Public Class frmGCPOINTSET
             G_GKoteiGW(3) = CInt(Val(txtGATEWAY4.Text))
 
             'ネットワーク
-            G_GKoteiNW(0) = CInt(Val(txtKOTEIIP1.Text))
-            G_GKoteiNW(1) = CInt(Val(txtKOTEIIP2.Text))
-            G_GKoteiNW(2) = CInt(Val(txtKOTEIIP3.Text))
-            G_GKoteiNW(3) = 0
+            G_GKoteiNW(0) = G_GKoteiAD(0) And G_GKoteiNM(0)
+            G_GKoteiNW(1) = G_GKoteiAD(1) And G_GKoteiNM(1)
+            G_GKoteiNW(2) = G_GKoteiAD(2) And G_GKoteiNM(2)
+            G_GKoteiNW(3) = G_GKoteiAD(3) And G_GKoteiNM(3)
 
 
             'ブロードキャスト
-            G_GKoteiBC(0) = CInt(Val(txtKOTEIIP1.Text))
-            G_GKoteiBC(1) = CInt(Val(txtKOTEIIP2.Text))
-            G_GKoteiBC(2) = CInt(Val(txtKOTEIIP3.Text))
-            G_GKoteiBC(3) = 255
+            G_GKoteiBC(0) = G_GKoteiAD(0) Or (255 - G_GKoteiNM(0))
+            G_GKoteiBC(1) = G_GKoteiAD(1) Or (255 - G_GKoteiNM(1))
+            G_GKoteiBC(2) = G_GKoteiAD(2) Or (255 - G_GKoteiNM(2))
+            G_GKoteiBC(3) = G_GKoteiAD(3) Or (255 - G_GKoteiNM(3))
 
             ' Runs only in fixed-IP mode. In DHCP mode the G_GKoteiAD, G_GKoteiNM, G_GKoteiGW,
             ' network and broadcast values keep whatever they held before.
             DoSetIniFileIP_KOTEI()
 
         End If
+
+        'データファイルに書き込み
+        DoSetIniFileIP()
 
         Return 0
 

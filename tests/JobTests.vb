@@ -141,6 +141,11 @@ Public Class JobTests
             Assert.Equal("DNSアドレス2へは0～255の範囲で入力してください", Main.lblMsg.Text)
 
             Main.txtIPDNS21.Text = "0"
+            Main.txtDelay.Text = "x"
+            Main.btnSetStart.PerformClick()
+            Assert.StartsWith("ファイル送信処理エラー:", Main.lblMsg.Text)
+
+            Main.txtDelay.Text = "35"
             Main.rbKotei.PerformClick()
             Main.txtGATEWAY1.Text = ""
             Main.btnSetStart.PerformClick()

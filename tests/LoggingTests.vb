@@ -8,8 +8,7 @@ Public Class LoggingTests
         Dim LoggingIni As String = IO.Path.Combine(Folder, "Logging.ini")
         Dim Shipped As String = IO.File.ReadAllText(LoggingIni)
         Try
-            IO.File.WriteAllText(LoggingIni, "[LogFilesInfo]" & vbCrLf & "LogFiles=1" & vbCrLf & "[LogIDName]" & vbCrLf & "Log1=Mainlog" & vbCrLf &
-                                 "[Mainlog]" & vbCrLf & "FileName=Small" & vbCrLf & "LogUnit=B" & vbCrLf & "LogSize=10" & vbCrLf & "LogGeneration=2" & vbCrLf)
+            WriteMainlog("B", 10)
             KSPLoggingInit()
             KSPWrite_Master_Log(3, "first")
             Assert.EndsWith(" first" & vbCrLf, Text("Small-1.log"))
@@ -21,10 +20,26 @@ Public Class LoggingTests
             Assert.EndsWith(" second" & vbCrLf, Text("Small-2.log"))
             Assert.Equal("", Text("Small-1.log"))
             Assert.Contains("NowGeneration=1", Text("Logging.ini"))
+
+            ' An unknown unit counts as kilobytes, and gigabytes may pass 2 GB.
+            For Each Unit As String In {"k", "G"}
+                IO.File.Delete(IO.Path.Combine(Folder, "Small-1.log"))
+                WriteMainlog(Unit, 2)
+                KSPLoggingInit()
+                KSPWrite_Master_Log(3, "third")
+                KSPWrite_Master_Log(3, "fourth")
+                Assert.Contains(" third" & vbCrLf, Text("Small-1.log"))
+                Assert.EndsWith(" fourth" & vbCrLf, Text("Small-1.log"))
+            Next
         Finally
             IO.File.WriteAllText(LoggingIni, Shipped)
             KSPLoggingInit()
         End Try
+    End Sub
+
+    Private Sub WriteMainlog(ByVal Unit As String, ByVal Size As Integer)
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "Logging.ini"), "[LogFilesInfo]" & vbCrLf & "LogFiles=1" & vbCrLf & "[LogIDName]" & vbCrLf & "Log1=Mainlog" & vbCrLf &
+                             "[Mainlog]" & vbCrLf & "FileName=Small" & vbCrLf & "LogUnit=" & Unit & vbCrLf & "LogSize=" & Size & vbCrLf & "LogGeneration=2" & vbCrLf)
     End Sub
 
     <Fact>

@@ -70,8 +70,20 @@ Friend Module Program
         Dialog.btnCheckIP.PerformClick()
     End Sub
 
-    ''' <summary>The main window, opened through a device check of 127.0.0.1.</summary>
+    ''' <summary>
+    ''' The main window, opened through a device check of 127.0.0.1. A failed check is answered No
+    ''' and the dialog closed, so the main window stays hidden.
+    ''' </summary>
     Function OpenMainWindow() As frmGCPOINTSET
-        Return StartMainWindow(Sub(Window) CheckDevice(DirectCast(Window, FrmGCointIP), "127.0.0.1"))
+        Return StartMainWindow(
+            Sub(Window)
+                Dim Dialog As FrmGCointIP = TryCast(Window, FrmGCointIP)
+                If Dialog Is Nothing Then
+                    Window.DialogResult = DialogResult.No
+                    Return
+                End If
+                CheckDevice(Dialog, "127.0.0.1")
+                If Dialog.DialogResult <> DialogResult.OK Then Dialog.btnClose.PerformClick()
+            End Sub)
     End Function
 End Module

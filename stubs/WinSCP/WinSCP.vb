@@ -5,7 +5,8 @@
 ' environment variable GCPOINT_DEVICES names (default: "devices" in the working folder, which
 ' DoExecWinSCP sets to the program's folder).
 ' A host key, where the device has one, is in the file "hostkey" of the device's folder.
-' Each command and its outcome go to the log; the first failure stops it with exit code 1.
+' As in WinSCP, a command's arguments are split at spaces, and an argument that holds spaces is
+' quoted. Each command and its outcome go to the log; the first failure stops it with exit code 1.
 Module WinSCP
     Private Log As IO.StreamWriter
 
@@ -45,6 +46,12 @@ Module WinSCP
             Dim Command As String = If(Space < 0, Line, Line.Substring(0, Space)).ToLower()
             Dim Argument As String = If(Space < 0, "", Line.Substring(Space + 1).Trim())
             Write("> " & Line)
+            Dim Parts As List(Of String) = Split(Argument)
+            If Command <> "open" AndAlso Command <> "option" AndAlso Parts.Count > 1 Then
+                Write("Error: too many parameters for command '" & Command & "'")
+                Return 1
+            End If
+            If Parts.Count = 1 Then Argument = Parts(0)
 
             Select Case Command
                 Case "option"
@@ -115,6 +122,14 @@ Module WinSCP
         End If
         Write("Connected to " & Address)
         Return Device
+    End Function
+
+    Private Function Split(ByVal Arguments As String) As List(Of String)
+        Dim Parts As New List(Of String)
+        For Each Part As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Arguments, "(?:""[^""]*""|[^ ])+")
+            Parts.Add(Part.Value.Replace("""", ""))
+        Next
+        Return Parts
     End Function
 
     Private Sub Write(ByVal Text As String)
