@@ -42,22 +42,20 @@ Module WinSCP
         For Each Line As String In Lines
             Line = Line.Trim()
             If Line = "" Then Continue For
-            Dim Space As Integer = Line.IndexOf(" "c)
-            Dim Command As String = If(Space < 0, Line, Line.Substring(0, Space)).ToLower()
-            Dim Argument As String = If(Space < 0, "", Line.Substring(Space + 1).Trim())
             Write("> " & Line)
-            Dim Parts As List(Of String) = Split(Argument)
-            If Command <> "open" AndAlso Command <> "option" AndAlso Parts.Count > 1 Then
+            Dim Parts As List(Of String) = Split(Line)
+            Dim Command As String = Parts(0).ToLower()
+            If Command <> "open" AndAlso Command <> "option" AndAlso Parts.Count > 2 Then
                 Write("Error: too many parameters for command '" & Command & "'")
                 Return 1
             End If
-            If Parts.Count = 1 Then Argument = Parts(0)
+            Dim Argument As String = If(Parts.Count > 1, Parts(1), "")
 
             Select Case Command
                 Case "option"
                     Write("Option accepted")
                 Case "open"
-                    Device = Connect(Argument, Devices)
+                    Device = Connect(Parts, Devices)
                     If Device Is Nothing Then Return 1
                     RemoteDir = "/"
                 Case "lcd"
@@ -99,12 +97,12 @@ Module WinSCP
     ''' open USER:PASS@ADDRESS -certificate="KEY": returns the device's folder, or Nothing when there
     ''' is no device at the address or its host key isn't the one given.
     ''' </summary>
-    Private Function Connect(ByVal Argument As String, ByVal Devices As String) As String
-        Dim Target As String = Argument.Split(" "c)(0)
-        Dim Address As String = Target.Substring(Target.LastIndexOf("@"c) + 1)
+    Private Function Connect(ByVal Parts As List(Of String), ByVal Devices As String) As String
+        Dim Address As String = Parts(1).Substring(Parts(1).LastIndexOf("@"c) + 1)
         Dim Key As String = ""
-        Dim KeyAt As Integer = Argument.IndexOf("-certificate=")
-        If KeyAt >= 0 Then Key = Argument.Substring(KeyAt + 13).Trim().Trim(""""c)
+        For Each Part As String In Parts
+            If Part.StartsWith("-certificate=") Then Key = Part.Substring(13)
+        Next
 
         Dim Device As String = IO.Path.Combine(Devices, Address)
         If Not IO.Directory.Exists(Device) Then
