@@ -82,18 +82,18 @@ Module ModGCPOINT
     Public Sub DoReadIniFile()
         Dim WORK As String
         Dim wPath As String
-        Dim LOGFILE As String
+        Dim INIFILE As String
         Dim INISECTION As String
 
-        LOGFILE = G_MyPath & "\SYSTEM.INI"   'INIファイルパス（アプリケーションカレントディレクトリ）
+        INIFILE = G_MyPath & "\SYSTEM.INI"   'INIファイルパス（アプリケーションカレントディレクトリ）
 
         'SYSTEM
         INISECTION = "SYSTEM"
 
-        G_MyLOGLEVELLimit = Val(KSPDoGetIniString2(INISECTION, "LogLevel", "5", LOGFILE))
+        G_MyLOGLEVELLimit = Val(KSPDoGetIniString2(INISECTION, "LogLevel", "5", INIFILE))
 
         'メールプログラムパス
-        wPath = KSPDoGetIniString2(INISECTION, "MAILPRG", G_SendMailPath, LOGFILE)
+        wPath = KSPDoGetIniString2(INISECTION, "MAILPRG", G_SendMailPath, INIFILE)
         ' A relative MAILPRG path is resolved against the application folder, not the process's
         ' current directory.
         If System.IO.Path.IsPathRooted(wPath) Then
@@ -103,74 +103,74 @@ Module ModGCPOINT
         End If
 
         'P35_DELAY
-        G_P35_DELAY = Val(KSPDoGetIniString2(INISECTION, "P35DELAY", G_P35_DELAY, LOGFILE))
+        G_P35_DELAY = Val(KSPDoGetIniString2(INISECTION, "P35DELAY", G_P35_DELAY, INIFILE))
 
 
         INISECTION = "USER"
 
         'ＧＣユーザー番号
-        G_UserNo = Val(KSPDoGetIniString2(INISECTION, "USERNO", G_UserNo.ToString, LOGFILE))
+        G_UserNo = Val(KSPDoGetIniString2(INISECTION, "USERNO", G_UserNo.ToString, INIFILE))
 
         'ＧＣ機番
-        G_EquipNo = Val(KSPDoGetIniString2(INISECTION, "EQIPNO", G_EquipNo.ToString, LOGFILE))
+        G_EquipNo = Val(KSPDoGetIniString2(INISECTION, "EQIPNO", G_EquipNo.ToString, INIFILE))
 
         'ＤＨＣＰ設定
-        G_DHCP_Mode = Val(KSPDoGetIniString2(INISECTION, "IPMODE", G_DHCP_Mode.ToString, LOGFILE))
+        G_DHCP_Mode = Val(KSPDoGetIniString2(INISECTION, "IPMODE", G_DHCP_Mode.ToString, INIFILE))
 
         '----------------------------------IP設定----------------------------------
         INISECTION = "IP"
 
         '【GCPOINT  通信用IPアドレス】
-        WORK = KSPDoGetIniString2(INISECTION, "IP_GCPOINT", DoConvIP(G_GCpointIp), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_GCPOINT", DoConvIP(G_GCpointIp), INIFILE)
         DoConvStringToIP(WORK, G_GCpointIp)
 
         '【親機  IPアドレス】
-        WORK = KSPDoGetIniString2(INISECTION, "IP_OYAKI", DoConvIP(G_OyakiIp), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_OYAKI", DoConvIP(G_OyakiIp), INIFILE)
         DoConvStringToIP(WORK, G_OyakiIp)
 
         '【DNSサーバー】
-        WORK = KSPDoGetIniString2(INISECTION, "IP_DNS", DoConvIP(G_DNSIp), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_DNS", DoConvIP(G_DNSIp), INIFILE)
         DoConvStringToIP(WORK, G_DNSIp)
 
 
         '【GCPOINT  固定ＩＰアドレス】
-        WORK = KSPDoGetIniString2(INISECTION, "IP_KOTEI", DoConvIP(G_GKoteiAD), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_KOTEI", DoConvIP(G_GKoteiAD), INIFILE)
         DoConvStringToIP(WORK, G_GKoteiAD)
-        WORK = KSPDoGetIniString2(INISECTION, "IP_MASK", DoConvIP(G_GKoteiNM), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_MASK", DoConvIP(G_GKoteiNM), INIFILE)
         DoConvStringToIP(WORK, G_GKoteiNM)
-        WORK = KSPDoGetIniString2(INISECTION, "IP_NETWORK", DoConvIP(G_GKoteiNW), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_NETWORK", DoConvIP(G_GKoteiNW), INIFILE)
         DoConvStringToIP(WORK, G_GKoteiNW)
-        WORK = KSPDoGetIniString2(INISECTION, "IP_BROADCAST", DoConvIP(G_GKoteiBC), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_BROADCAST", DoConvIP(G_GKoteiBC), INIFILE)
         DoConvStringToIP(WORK, G_GKoteiBC)
-        WORK = KSPDoGetIniString2(INISECTION, "IP_GATEWAY", DoConvIP(G_GKoteiGW), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_GATEWAY", DoConvIP(G_GKoteiGW), INIFILE)
         DoConvStringToIP(WORK, G_GKoteiGW)
 
         '【DNSサーバー2】
-        WORK = KSPDoGetIniString2(INISECTION, "IP_DNS2", DoConvIP(G_DNSIp2), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_DNS2", DoConvIP(G_DNSIp2), INIFILE)
         DoConvStringToIP(WORK, G_DNSIp2)
 
         '【DNSサーバー3】
-        WORK = KSPDoGetIniString2(INISECTION, "IP_DNS3", DoConvIP(G_DNSIp3), LOGFILE)
+        WORK = KSPDoGetIniString2(INISECTION, "IP_DNS3", DoConvIP(G_DNSIp3), INIFILE)
         DoConvStringToIP(WORK, G_DNSIp3)
 
 
         ' URL関連
         INISECTION = "URL"
 
-        G_B2UpURL = KSPDoGetIniString2(INISECTION, "URL_UPDATE", G_B2UpURL, LOGFILE)
-        G_B2UpURL2 = KSPDoGetIniString2(INISECTION, "URL_TESTSERVER", G_B2UpURL2, LOGFILE)
+        G_B2UpURL = KSPDoGetIniString2(INISECTION, "URL_UPDATE", G_B2UpURL, INIFILE)
+        G_B2UpURL2 = KSPDoGetIniString2(INISECTION, "URL_TESTSERVER", G_B2UpURL2, INIFILE)
 
 
         ' SCP
         INISECTION = "SCP"
 
-        G_OptHostKey = KSPDoGetIniString2(INISECTION, "SSHRSA", G_OptHostKey, LOGFILE)
-        G_SCP_DELAY = Val(KSPDoGetIniString2(INISECTION, "DELAY", G_SCP_DELAY, LOGFILE))
+        G_OptHostKey = KSPDoGetIniString2(INISECTION, "SSHRSA", G_OptHostKey, INIFILE)
+        G_SCP_DELAY = Val(KSPDoGetIniString2(INISECTION, "DELAY", G_SCP_DELAY, INIFILE))
 
         ' DEBUG
         INISECTION = "DEBUG"
 
-        G_Debug = Val(KSPDoGetIniString2(INISECTION, "DEBUG", "0", LOGFILE))
+        G_Debug = Val(KSPDoGetIniString2(INISECTION, "DEBUG", "0", INIFILE))
 
     End Sub
 
@@ -179,88 +179,88 @@ Module ModGCPOINT
     ''' other keys, and none of these three routines writes another's keys.
     ''' </summary>
     Public Sub DoSetIniFileSCP()
-        Dim LOGFILE As String   'INIファイルパス（アプリケーションカレントディレクトリ）
+        Dim INIFILE As String   'INIファイルパス（アプリケーションカレントディレクトリ）
         Dim INISECTION As String
 
-        LOGFILE = G_MyPath & "\SYSTEM.INI"
+        INIFILE = G_MyPath & "\SYSTEM.INI"
 
         '----------------------------------IP設定----------------------------------
         INISECTION = "IP"
 
         '【GCPOINT  通信用IPアドレス】
         Call KSPDoSetIniString(INISECTION, "IP_GCPOINT", _
-            DoConvIP(G_GCpointIp), LOGFILE)
+            DoConvIP(G_GCpointIp), INIFILE)
 
         ' SCP
         INISECTION = "SCP"
 
-        Call KSPDoSetIniString(INISECTION, "SSHRSA", G_OptHostKey, LOGFILE)
+        Call KSPDoSetIniString(INISECTION, "SSHRSA", G_OptHostKey, INIFILE)
     End Sub
 
     Public Sub DoSetIniFileIP()
-        Dim LOGFILE As String   'INIファイルパス（アプリケーションカレントディレクトリ）
+        Dim INIFILE As String   'INIファイルパス（アプリケーションカレントディレクトリ）
         Dim INISECTION As String
 
-        LOGFILE = G_MyPath & "\SYSTEM.INI"
+        INIFILE = G_MyPath & "\SYSTEM.INI"
 
 
         'SYSTEM
         INISECTION = "SYSTEM"
 
-        Call KSPDoSetIniString(INISECTION, "P35DELAY", G_P35_DELAY.ToString, LOGFILE)
+        Call KSPDoSetIniString(INISECTION, "P35DELAY", G_P35_DELAY.ToString, INIFILE)
 
 
         INISECTION = "USER"
 
         'ＧＣユーザー番号
-        Call KSPDoSetIniString(INISECTION, "USERNO", G_UserNo.ToString, LOGFILE)
+        Call KSPDoSetIniString(INISECTION, "USERNO", G_UserNo.ToString, INIFILE)
 
         'ＧＣ機番
-        Call KSPDoSetIniString(INISECTION, "EQIPNO", G_EquipNo.ToString, LOGFILE)
+        Call KSPDoSetIniString(INISECTION, "EQIPNO", G_EquipNo.ToString, INIFILE)
 
         'ＤＨＣＰ設定
-        Call KSPDoSetIniString(INISECTION, "IPMODE", G_DHCP_Mode.ToString, LOGFILE)
+        Call KSPDoSetIniString(INISECTION, "IPMODE", G_DHCP_Mode.ToString, INIFILE)
 
         '----------------------------------IP設定----------------------------------
         INISECTION = "IP"
 
         '【親機  IPアドレス】
         Call KSPDoSetIniString(INISECTION, "IP_OYAKI", _
-            DoConvIP(G_OyakiIp), LOGFILE)
+            DoConvIP(G_OyakiIp), INIFILE)
 
         '【DNSサーバー】
         Call KSPDoSetIniString(INISECTION, "IP_DNS", _
-            DoConvIP(G_DNSIp), LOGFILE)
+            DoConvIP(G_DNSIp), INIFILE)
 
         '【DNS2】
         Call KSPDoSetIniString(INISECTION, "IP_DNS2", _
-            DoConvIP(G_DNSIp2), LOGFILE)
+            DoConvIP(G_DNSIp2), INIFILE)
 
         '【DNS3】
         Call KSPDoSetIniString(INISECTION, "IP_DNS3", _
-            DoConvIP(G_DNSIp3), LOGFILE)
+            DoConvIP(G_DNSIp3), INIFILE)
     End Sub
 
     Public Sub DoSetIniFileIP_KOTEI()
-        Dim LOGFILE As String   'INIファイルパス（アプリケーションカレントディレクトリ）
+        Dim INIFILE As String   'INIファイルパス（アプリケーションカレントディレクトリ）
         Dim INISECTION As String
 
-        LOGFILE = G_MyPath & "\SYSTEM.INI"
+        INIFILE = G_MyPath & "\SYSTEM.INI"
 
         '----------------------------------IP設定----------------------------------
         INISECTION = "IP"
 
         '【GCPOINT  固定ＩＰアドレス】
         Call KSPDoSetIniString(INISECTION, "IP_KOTEI", _
-            DoConvIP(G_GKoteiAD), LOGFILE)
+            DoConvIP(G_GKoteiAD), INIFILE)
         Call KSPDoSetIniString(INISECTION, "IP_MASK", _
-            DoConvIP(G_GKoteiNM), LOGFILE)
+            DoConvIP(G_GKoteiNM), INIFILE)
         Call KSPDoSetIniString(INISECTION, "IP_NETWORK", _
-            DoConvIP(G_GKoteiNW), LOGFILE)
+            DoConvIP(G_GKoteiNW), INIFILE)
         Call KSPDoSetIniString(INISECTION, "IP_BROADCAST", _
-            DoConvIP(G_GKoteiBC), LOGFILE)
+            DoConvIP(G_GKoteiBC), INIFILE)
         Call KSPDoSetIniString(INISECTION, "IP_GATEWAY", _
-            DoConvIP(G_GKoteiGW), LOGFILE)
+            DoConvIP(G_GKoteiGW), INIFILE)
     End Sub
 
     '=========================================================================
