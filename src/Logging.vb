@@ -163,7 +163,7 @@ Err_Process:
         Dim Log As Integer
         Dim LogFileSize As Long
         Dim wLoggingInf As New StringBuilder(256)
-        Dim intStrBufSize As Integer
+        Dim intUnitSize As Integer
         Dim Val_LoggingInfoINIFileName As String
 
         ' The INI file is always looked up in the program's own folder.
@@ -188,11 +188,11 @@ Err_Process:
                 ' // 設定ログサイズを求める
                 ' //----------------------------------------------------------------
                 RetVal = GetPrivateProfileString(AdmLogs(Log).IDName, "LogUnit", "K", wLoggingInf, Convert.ToUInt32(wLoggingInf.Capacity), Val_LoggingInfoINIFileName)
-                intStrBufSize = KSPUnitToNum(wLoggingInf.ToString())
+                intUnitSize = KSPUnitToNum(wLoggingInf.ToString())
 
                 ' Size in bytes is unit times LogSize, e.g. LogUnit "M" and LogSize 5 give
                 ' 5242880. With both keys absent, "K" times 1 gives 1024.
-                LogFileSize = CLng(intStrBufSize) * GetPrivateProfileInt(AdmLogs(Log).IDName, "LogSize", 1, Val_LoggingInfoINIFileName)
+                LogFileSize = CLng(intUnitSize) * GetPrivateProfileInt(AdmLogs(Log).IDName, "LogSize", 1, Val_LoggingInfoINIFileName)
 
                 AdmLogs(Log).Filesize = LogFileSize
                 AdmLogs(Log).FileGeneration = GetPrivateProfileInt(AdmLogs(Log).IDName, "LogGeneration", 1, Val_LoggingInfoINIFileName)
