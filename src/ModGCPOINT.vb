@@ -312,7 +312,7 @@ Module ModGCPOINT
     ''' </summary>
     Public Sub DoConvStringToIP(ByVal IpString As String, ByVal sIP() As Integer)
         Dim CmpDummy() As String
-        CmpDummy = IpString.Split(CType(".", Char))
+        CmpDummy = IpString.Split("."c)
         If CmpDummy.Length < 4 Then
             Exit Sub
         End If

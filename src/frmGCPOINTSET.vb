@@ -628,8 +628,6 @@ Public Class frmGCPOINTSET
     ''' </summary>
     Private Function DoSendToGcPoint() As Integer
 
-        Dim iMisc As Integer = 0
-
         'コマンドファイル作成
         If DoMakeSCTXT() < 0 Then
             Return -1
